@@ -252,7 +252,7 @@ ERR_SetaSelecionado:
     End Sub
     Private Sub Form_Load() Handles MyBase.Load
 
-        Me.Location = New System.Drawing.Point((System.Windows.Forms.Screen.GetBounds(Me.Location).Height / 2) - (Me.Height / 2), (System.Windows.Forms.Screen.GetBounds(Me.Location).Width / 2) - (Me.Width / 2))
+        Me.Location = New System.Drawing.Point((System.Windows.Forms.Screen.GetBounds(Me.Location).Width / 2) - (Me.Width / 2), (System.Windows.Forms.Screen.GetBounds(Me.Location).Height / 2) - (Me.Height / 2))
 
         stBar_Control.Width = Me.ScaleWidth
 
@@ -417,7 +417,7 @@ ERR_SetaSelecionado:
             .CodGrupoFator = SELECAO.CodGrupo
             .TotalSet = False
 
-            Call .MontaSet(crEnumFatorQualSet.cr0Grupos)
+            Call .MontaSet(crEnumFatorQualSet.cr0Grupo)
 
             If .Retorno = 0 Then
 
@@ -704,7 +704,7 @@ Erro_CarregaFatoresCombo:
 
                 .OrdemSet = iOrdem
 
-                Call .MontaSet(crEnumFatorQualSet.cr0Grupos)
+                Call .MontaSet(crEnumFatorQualSet.cr0Grupo)
 
                 Do While .Retorno = 0
 
@@ -722,7 +722,7 @@ Erro_CarregaFatoresCombo:
                         .Text = CRFatorMgrLib.oFator.DenominacaoGrupo
                     End With
 
-                    Call .LeProximo(crEnumFatorQualSet.cr0Grupos)
+                    Call .LeProximo(crEnumFatorQualSet.cr0Grupo)
 
                     VBLibrary.VB6Methods.DoEvents6()
 

@@ -609,6 +609,7 @@ TrataErro:
             mCodGrupoFator = mDset.Fields("CodGrupoFator").Value
             mCodFator = mDset.Fields("CodFator").Value
             mDenominacaoFator = "" & mDset.Fields("DenominacaoFator").Value
+            mDescricaoFator = "" & mDset.Fields("DescricaoFator").Value
             mOrdemGrau = 0 & mDset.Fields("OrdemGrau").Value
             If VBLibrary.VB6VariantMethods.IsNull6(mDset.Fields("IdentificacaoGrau").Value) _
                 OrElse mDset.Fields("IdentificacaoGrau").Value = "" Then
@@ -619,6 +620,7 @@ TrataErro:
             mDescricaoGrau = "" & mDset.Fields("DescricaoGrau").Value
             mNumeroPontos = 0 & mDset.Fields("NumeroPontos").Value
             mSaida = 1
+            mDescricaoFator &= mDset.Fields("DescricaoFator1").Value & mDset.Fields("DescricaoFator2").Value & mDset.Fields("DescricaoFator3").Value
             mDescricaoGrau &= _
                 mDset.Fields("DescricaoGrau1").Value & _
                 mDset.Fields("DescricaoGrau2").Value & _
