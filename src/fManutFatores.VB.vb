@@ -54,6 +54,235 @@ Partial Friend Class fManutFatores
 
     End Sub
     ''' <summary>
+    ''' The toolbar: Incluir, Alterar, Excluir, Gravar and Substitui act on the open tab (on
+    ''' Fatores/Graus, on the node picked: iModoFator 0 the root, 1 a factor, 2 a grade); 8 and 9
+    ''' order the group list by code or by name. While a frame is open only Substitui is offered,
+    ''' and Gravar once the user has edited.
+    ''' </summary>
+    Private Sub CRTBAR1_Clicado(ByVal pBotao As CRToolBar80.crEnumTBBotoes)
+
+        On Error GoTo Erro_Clicado
+
+        Dim iRet As Short
+        Dim sCodigo As String
+
+        If iTabAtiva = 0 Then
+
+            Select Case pBotao
+                Case CRToolBar80.crEnumTBBotoes.crTBBIncluir
+                    fLoading = True
+                    txCodGrupo.Text = ""
+                    txDenomGrupo.Text = ""
+                    frEdicaoGrupo.Enabled = True
+                    txCodGrupo.Enabled = True
+                    iModoEdicao = 1
+                    CRTBAR1.CR_SetBarra("222210022")
+
+                Case CRToolBar80.crEnumTBBotoes.crTBBAlterar
+                    With oFator
+                        .CodGrupoFator = SELECAO.CodGrupo
+                        .TotalSet = False
+                        Call .MontaSet(crEnumFatorQualSet.cr0Grupo)
+                        If .Retorno <> 0 Then GoTo EXIT_Clicado
+                        fLoading = True
+                        txCodGrupo.Text = .CodGrupoFator
+                        txDenomGrupo.Text = .DenominacaoGrupo
+                    End With
+                    frEdicaoGrupo.Enabled = True
+                    txCodGrupo.Enabled = False
+                    iModoEdicao = 0
+                    CRTBAR1.CR_SetBarra("222210022")
+
+                Case CRToolBar80.crEnumTBBotoes.crTBBGravar
+                    With oFator
+                        .CodGrupoFator = txCodGrupo.Text
+                        .DenominacaoGrupo = txDenomGrupo.Text
+                        Call .BuscaChave(crEnumFatorQualSet.cr0Grupo)
+                        Call .Salva(iModoEdicao, crEnumFatorQualSet.cr0Grupo)
+                        If .Retorno <> 0 Then GoTo EXIT_Clicado
+                    End With
+                    frEdicaoGrupo.Enabled = False
+                    sCarregaGrupos()
+
+                Case CRToolBar80.crEnumTBBotoes.crTBBExcluir
+                    With oFator
+                        .CodGrupoFator = SELECAO.CodGrupo
+                        .TotalSet = True
+                        Call .MontaSet(crEnumFatorQualSet.cr1Fatores)
+                        If .Retorno = 0 Then
+                            iRet = oErr.CR_ExibeErros(0, "O grupo " & SELECAO.CodGrupo & " possui fatores e não pode ser excluído.", 16, "Exclusão de Grupo", 0)
+                            GoTo EXIT_Clicado
+                        End If
+                        .CodGrupoFator = SELECAO.CodGrupo
+                        Call .Exclui(crEnumFatorQualSet.cr0Grupo)
+                    End With
+                    sSubstituiGrupo()
+
+                Case CRToolBar80.crEnumTBBotoes.crTBBSubstitui
+                    sSubstituiGrupo()
+
+                Case CRToolBar80.crEnumTBBotoes.crTBBOrdemCodigo, CRToolBar80.crEnumTBBotoes.crTBBOrdemNome
+                    iOrdem = IIf(pBotao = CRToolBar80.crEnumTBBotoes.crTBBOrdemCodigo, 0, 1)
+                    sCarregaGrupos()
+            End Select
+
+        Else
+
+            With oFator
+                .CodGrupoFator = SELECAO.CodGrupo
+                .CodFator = SELECAO.CodFator
+                .TotalSet = False
+
+                Select Case pBotao
+                    Case CRToolBar80.crEnumTBBotoes.crTBBIncluir
+                        fLoading = True
+                        iModoEdicao = 1
+                        If iModoFator = 0 Then
+                            sLimpaDados(True)
+                            .Avaliador = 0
+                            sCarregaFatoresCombo(cbFator)
+                            SetaSelecionado()
+                            sCodigo = CodFatorNumerico()
+                            If Val(sCodigo) > 0 Then txCodFator.Text = sCodigo
+                            txCodFator.Enabled = True
+                            cbFator.Visible = True
+                            lblUsaGraus.Visible = True
+                            sMostraFrame(frEdicaoFator)
+                        Else
+                            sLimpaDados(False)
+                            lblFator.Text = sNomeFator
+                            txOrdemGrau.Text = .CalcProximoGrau()
+                            sMostraFrame(frEdicaoGrau)
+                        End If
+
+                    Case CRToolBar80.crEnumTBBotoes.crTBBAlterar
+                        iModoEdicao = 0
+                        If iModoFator = 1 Then
+                            Call .MontaSet(crEnumFatorQualSet.cr1Fatores)
+                            If .Retorno <> 0 Then GoTo EXIT_Clicado
+                            fLoading = True
+                            txCodFator.Text = .CodFator
+                            txNomeFator.Text = .DenominacaoFator
+                            txDescrFator.Text = .DescricaoFator
+                            chkAvaliador.Value = IIf(.Avaliador = 0, VBLibrary.VBRUN.CheckBoxConstants.vbUnchecked, VBLibrary.VBRUN.CheckBoxConstants.vbChecked)
+                            txCodFator.Enabled = False
+                            cbFator.Visible = False
+                            lblUsaGraus.Visible = False
+                            sMostraFrame(frEdicaoFator)
+                        Else
+                            .OrdemGrau = CShort(txOrdemGrau.Text)
+                            Call .MontaSet(crEnumFatorQualSet.cr2Graus)
+                            If .Retorno <> 0 Then GoTo EXIT_Clicado
+                            fLoading = True
+                            lblFator.Text = sNomeFator
+                            txOrdemGrau.Text = .OrdemGrau
+                            txIDGrau.Text = .IdentificacaoGrau
+                            txNroPontos.Text = .NumeroPontos
+                            txDescrGrau.Text = .DescricaoGrau
+                            txDescricaoWEB.Text = .DescricaoWEB
+                            sMostraFrame(frEdicaoGrau)
+                        End If
+
+                    Case CRToolBar80.crEnumTBBotoes.crTBBGravar
+                        If frEdicaoFator.Visible Then
+                            .CodFator = txCodFator.Text
+                            .DenominacaoFator = txNomeFator.Text
+                            .DescricaoFator = txDescrFator.Text
+                            ' Checked keeps a non-zero Avaliador as it was (9 marks the factor
+                            ' whose grades were copied last).
+                            If chkAvaliador.Value = VBLibrary.VBRUN.CheckBoxConstants.vbUnchecked Then
+                                .Avaliador = 0
+                            ElseIf .Avaliador = 0 Then
+                                .Avaliador = 1
+                            End If
+                            Call .BuscaChave(crEnumFatorQualSet.cr1Fatores)
+                            Call .Salva(iModoEdicao, crEnumFatorQualSet.cr1Fatores)
+                            If .Retorno <> 0 Then GoTo EXIT_Clicado
+                            ' Index 0 is "Nenhum"; any other pick reads "code - name".
+                            If iModoEdicao = 1 And cbFator.ListIndex > 0 Then
+                                sCodigo = cbFator.List(cbFator.ListIndex)
+                                Call fDuplicaGraus(SELECAO.CodGrupo, txCodFator.Text, Strings.Left(sCodigo, InStr(sCodigo, " - ") - 1))
+                            End If
+                        Else
+                            .OrdemGrau = CShort(txOrdemGrau.Text)
+                            .IdentificacaoGrau = txIDGrau.Text
+                            .NumeroPontos = Val(txNroPontos.Text)
+                            .DescricaoGrau = txDescrGrau.Text
+                            .DescricaoWEB = txDescricaoWEB.Text
+                            Call .BuscaChave(crEnumFatorQualSet.cr2Graus)
+                            Call .Salva(iModoEdicao, crEnumFatorQualSet.cr2Graus)
+                            If .Retorno <> 0 Then GoTo EXIT_Clicado
+                        End If
+                        sSubstituiFator()
+
+                    Case CRToolBar80.crEnumTBBotoes.crTBBExcluir
+                        If iModoFator = 2 Then
+                            .OrdemGrau = CShort(txOrdemGrau.Text)
+                            Call .Exclui(crEnumFatorQualSet.cr2Graus)
+                        ElseIf .CalcProximoGrau() > 1 Then
+                            iRet = oErr.CR_ExibeErros(0, "O fator " & SELECAO.CodFator & " possui graus e não pode ser excluído.", 16, "Exclusão de Fator", 0)
+                            GoTo EXIT_Clicado
+                        Else
+                            Call .Exclui(crEnumFatorQualSet.cr1Fatores)
+                        End If
+                        sSubstituiFator()
+
+                    Case CRToolBar80.crEnumTBBotoes.crTBBSubstitui
+                        sSubstituiFator()
+                End Select
+            End With
+
+        End If
+
+EXIT_Clicado:
+        fLoading = False
+        Exit Sub
+
+Erro_Clicado:
+        iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
+                                16, "Barra de Ferramentas", 0)
+        Resume EXIT_Clicado
+    End Sub
+    ''' <summary>
+    ''' Shows an edit frame of the Fatores/Graus tab over SSTab1, which lies above it, with only
+    ''' Substitui offered until the user edits.
+    ''' </summary>
+    Private Sub sMostraFrame(ByVal pFrame As VBLibrary.VB6Frame)
+        pFrame.Visible = True
+        pFrame.BringToFront()
+        CRTBAR1.CR_SetBarra("22221")
+    End Sub
+    ''' <summary>
+    ''' Drops the group's edit and the pick, empties the boxes and status panel 1, disables tab 1
+    ''' and reloads the list.
+    ''' </summary>
+    Private Sub sSubstituiGrupo()
+        fLoading = True
+        txCodGrupo.Text = ""
+        txDenomGrupo.Text = ""
+        fLoading = False
+        frEdicaoGrupo.Enabled = False
+        txCodGrupo.Enabled = False
+        SELECAO.CodGrupo = ""
+        stBar.Panels(1).Text = ""
+        SSTab1.TabEnabled(1) = False
+        sCarregaGrupos()
+    End Sub
+    ''' <summary>
+    ''' Hides and empties the factor and grade frames and reloads the tree.
+    ''' </summary>
+    Private Sub sSubstituiFator()
+        fLoading = True
+        sLimpaDados(True)
+        sLimpaDados(False)
+        fLoading = False
+        frEdicaoFator.Visible = False
+        frEdicaoGrau.Visible = False
+        cbFator.Visible = False
+        lblUsaGraus.Visible = False
+        sCarregaFatores()
+    End Sub
+    ''' <summary>
     ''' Copies every grade of factor pFatorSel, in OrdemGrau order, into new CAD_FATOR_GRAU rows
     ''' under group pCodGrupo and factor pCodFator, keeping order, identification, points and all
     ''' description fields.
