@@ -9,17 +9,6 @@ Public Class BarraTeste
         Semeia()
     End Sub
 
-    ''' <summary>The rows of pSql, one line each of its column V.</summary>
-    Private Function Linhas(ByVal pSql As String) As List(Of String)
-        Dim lLinhas As New List(Of String)
-        Dim lRs = mCnx.Execute(pSql)
-        Do While Not lRs.EOF
-            lLinhas.Add("" & lRs.Fields("V").Value)
-            lRs.MoveNext()
-        Loop
-        Return lLinhas
-    End Function
-
     ''' <summary>Picks group G2 and opens the Fatores/Graus tab.</summary>
     Private Sub AbreFatores(ByVal f As fManutFatores)
         ClicaGrade(f, 2)
@@ -119,7 +108,7 @@ Public Class BarraTeste
                  f.Close()
                  Assert.Equal({1}, mErros)
              End Sub)
-        Assert.Equal("Novo", Valor("SELECT DenominacaoGrupo AS V FROM CAD_GRUPO_FATOR WHERE CodGrupoFator = 'G3'"))
+        Assert.Equal({"Novo"}, Linhas("SELECT DenominacaoGrupo AS V FROM CAD_GRUPO_FATOR WHERE CodGrupoFator = 'G3'"))
     End Sub
 
     <Fact>
@@ -142,6 +131,6 @@ Public Class BarraTeste
                  Assert.Equal("Repetido", f.txDenomGrupo.Text)
                  Assert.Equal({0, 0, 15}, mErros)
              End Sub)
-        Assert.Equal("2 2 Tecnico", Valor("SELECT (SELECT COUNT(*) FROM CAD_FATOR) || ' ' || (SELECT COUNT(*) FROM CAD_FATOR_GRAU) || ' ' || DenominacaoGrupo AS V FROM CAD_GRUPO_FATOR WHERE CodGrupoFator = 'G1'"))
+        Assert.Equal({"2 2 Tecnico"}, Linhas("SELECT (SELECT COUNT(*) FROM CAD_FATOR) || ' ' || (SELECT COUNT(*) FROM CAD_FATOR_GRAU) || ' ' || DenominacaoGrupo AS V FROM CAD_GRUPO_FATOR WHERE CodGrupoFator = 'G1'"))
     End Sub
 End Class

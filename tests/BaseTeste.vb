@@ -29,10 +29,15 @@ Public MustInherit Class BaseTeste
         Next
     End Sub
 
-    ''' <summary>The column V of the first row that pSql selects.</summary>
-    Protected Function Valor(ByVal pSql As String) As Object
+    ''' <summary>The rows of pSql, one line each of its column V.</summary>
+    Protected Function Linhas(ByVal pSql As String) As List(Of String)
+        Dim lLinhas As New List(Of String)
         Dim lRs = mCnx.Execute(pSql)
-        Return If(lRs.EOF, Nothing, lRs.Fields("V").Value)
+        Do While Not lRs.EOF
+            lLinhas.Add("" & lRs.Fields("V").Value)
+            lRs.MoveNext()
+        Loop
+        Return lLinhas
     End Function
 
     ''' <summary>Two groups, G2 with factors 10 (grades 1 and 2) and 9 (none), G1 with none.</summary>

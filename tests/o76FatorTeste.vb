@@ -106,7 +106,7 @@ Public Class o76FatorTeste
         mFator.CodGrupoFator = "G1"
         mFator.Exclui(crEnumFatorQualSet.cr0Grupo)
         Assert.Equal(0S, mFator.Retorno)
-        Assert.Equal("G2 10 2", Valor("SELECT group_concat(x, ' ') AS V FROM (SELECT CodGrupoFator AS x FROM CAD_GRUPO_FATOR UNION ALL SELECT CodFator FROM CAD_FATOR UNION ALL SELECT OrdemGrau FROM CAD_FATOR_GRAU)"))
+        Assert.Equal({"G2 10 2"}, Linhas("SELECT group_concat(x, ' ') AS V FROM (SELECT CodGrupoFator AS x FROM CAD_GRUPO_FATOR UNION ALL SELECT CodFator FROM CAD_FATOR UNION ALL SELECT OrdemGrau FROM CAD_FATOR_GRAU)"))
     End Sub
 
     <Fact>
@@ -147,7 +147,7 @@ Public Class o76FatorTeste
         mFator.Salva(1, crEnumFatorQualSet.cr0Grupo)
         Assert.Equal(2S, mFator.Retorno)
         Assert.Equal({1024, 45, 15}, mErros)
-        Assert.Equal("Apoio", Valor("SELECT group_concat(DenominacaoGrupo) AS V FROM CAD_GRUPO_FATOR WHERE CodGrupoFator IN ('G2', 'G3')"))
+        Assert.Equal({"Apoio"}, Linhas("SELECT group_concat(DenominacaoGrupo) AS V FROM CAD_GRUPO_FATOR WHERE CodGrupoFator IN ('G2', 'G3')"))
     End Sub
 
     <Fact>
