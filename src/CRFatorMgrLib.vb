@@ -6,9 +6,9 @@ Friend Module CRFatorMgrLib
     Public goConexao As ADODB.Connection
     Public giClasseBD As Short
     Public oFator As o76Fator
-    Public oSql As CRSql80.CRSql
-    Public oErr As CRErro80.CRErro
-    Public oFAD As CRLibFAD80.CRLibFAD
+    Public oSql As New CRSql80.CRSql
+    Public oErr As New CRErro80.CRErro
+    Public oFAD As New CRLibFAD80.CRLibFAD
     Public IdCustom As String = ""
     Public SELECAO As tpSelecao
 End Module

@@ -12,9 +12,6 @@ Public Class o76ManutFatores
         goConexao = pConexao
         giClasseBD = pClasseBD
         oFator = New o76Fator With {.BDConexao = pConexao, .BDClasse = pClasseBD}
-        oSql = New CRSql80.CRSql
-        oErr = New CRErro80.CRErro
-        oFAD = New CRLibFAD80.CRLibFAD
         SELECAO = New tpSelecao With {.ModoOperacao = pModo, .MostraTitulo = pMostraTitulo, .CodGrupo = pCodGrupo}
         Using lForm As New fManutFatores
             lForm.ShowDialog()

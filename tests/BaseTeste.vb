@@ -16,10 +16,10 @@ Public MustInherit Class BaseTeste
     Protected Sub New()
         mCnx.Open("Data Source=" & mArquivo)
         mCnx.Execute(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CRFatorMgr80.sql")))
-        oErr = New CRErro80.CRErro With {.Responde = Function(pCodigo, pTexto)
-                                                         mErros.Add(pCodigo)
-                                                         Return mResposta
-                                                     End Function}
+        oErr.Responde = Function(pCodigo, pTexto)
+                            mErros.Add(pCodigo)
+                            Return mResposta
+                        End Function
     End Sub
 
     ''' <summary>Runs plain SQL on the test's database.</summary>
@@ -61,10 +61,6 @@ Public MustInherit Class BaseTela
         lOcioso = Sub()
                       RemoveHandler Application.Idle, lOcioso
                       Dim lForm = Application.OpenForms.OfType(Of fManutFatores)().Single()
-                      oErr.Responde = Function(pCodigo, pTexto)
-                                          mErros.Add(pCodigo)
-                                          Return mResposta
-                                      End Function
                       Try
                           pAcao(lForm)
                       Catch ex As Exception

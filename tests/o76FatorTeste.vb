@@ -7,7 +7,6 @@ Public Class o76FatorTeste
     Private ReadOnly mFator As New o76Fator
 
     Public Sub New()
-        oSql = New CRSql80.CRSql
         mFator.BDConexao = mCnx
         mFator.BDClasse = 2
         Semeia()
