@@ -340,9 +340,6 @@ Namespace VBLibrary
         Public Shadows Event Click As EventHandler
         Public Event DblClick As EventHandler
 
-        Private mRow As Integer
-        Private mCol As Integer
-
         Public Property AllowBigSelection As Boolean
         Public Property Appearance As MSFlexGridLib.AppearanceSettings
         Public Property BackColorBkg As Color
@@ -409,30 +406,15 @@ Namespace VBLibrary
         End Property
 
         Public Property Row As Integer
-            Get
-                Return mRow
-            End Get
-            Set(ByVal value As Integer)
-                mRow = value
-            End Set
-        End Property
-
         Public Property Col As Integer
-            Get
-                Return mCol
-            End Get
-            Set(ByVal value As Integer)
-                mCol = value
-            End Set
-        End Property
 
         Public Shadows Property Text As String
             Get
-                If mRow = 0 Then Return Columns(mCol).HeaderText
-                Return "" & MyBase.Rows(mRow - 1).Cells(mCol).Value
+                If Row = 0 Then Return Columns(Col).HeaderText
+                Return "" & MyBase.Rows(Row - 1).Cells(Col).Value
             End Get
             Set(ByVal value As String)
-                If mRow = 0 Then Columns(mCol).HeaderText = value Else MyBase.Rows(mRow - 1).Cells(mCol).Value = value
+                If Row = 0 Then Columns(Col).HeaderText = value Else MyBase.Rows(Row - 1).Cells(Col).Value = value
             End Set
         End Property
 
@@ -466,13 +448,13 @@ Namespace VBLibrary
 
         Protected Overrides Sub OnCellMouseClick(ByVal e As DataGridViewCellMouseEventArgs)
             MyBase.OnCellMouseClick(e)
-            mRow = e.RowIndex + 1
+            Row = e.RowIndex + 1
             RaiseEvent Click(Me, e)
         End Sub
 
         Protected Overrides Sub OnCellMouseDoubleClick(ByVal e As DataGridViewCellMouseEventArgs)
             MyBase.OnCellMouseDoubleClick(e)
-            mRow = e.RowIndex + 1
+            Row = e.RowIndex + 1
             RaiseEvent DblClick(Me, e)
         End Sub
     End Class
