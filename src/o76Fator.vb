@@ -395,7 +395,8 @@ TrataErro:
             SQL = SQL & " WHERE CodGrupoFator =$[" & mCodGrupoFator & "]"
         ElseIf pQual = crEnumFatorQualSet.cr1Fatores Then
             SQL = "SELECT * FROM CAD_FATOR"
-            SQL = SQL & " WHERE CodFator =$[" & mCodFator & "]"
+            SQL = SQL & " WHERE CodGrupoFator =$[" & mCodGrupoFator & "]"
+            SQL = SQL & " AND CodFator =$[" & mCodFator & "]"
         Else
             SQL = "SELECT * FROM CAD_FATOR_GRAU"
             SQL = SQL & " WHERE CodGrupoFator =$[" & mCodGrupoFator & "]"

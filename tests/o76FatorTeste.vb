@@ -68,6 +68,8 @@ Public Class o76FatorTeste
         Assert.True(mFator.BuscaChave(crEnumFatorQualSet.cr1Fatores))
         mFator.OrdemGrau = 3
         Assert.False(mFator.BuscaChave(crEnumFatorQualSet.cr2Graus))
+        mFator.CodGrupoFator = "G1"
+        Assert.False(mFator.BuscaChave(crEnumFatorQualSet.cr1Fatores))
         mFator.CodGrupoFator = "G7"
         Assert.False(mFator.BuscaChave(crEnumFatorQualSet.cr0Grupo))
     End Sub
