@@ -319,7 +319,7 @@ Erro_Clicado:
 
         ' With no grades to copy the method leaves before the two Avaliador updates, so the flags
         ' stay as they were.
-        If oRs.EOF Then Exit Function
+        If oRs.EOF Then GoTo EXIT_fDuplicaGraus
 
         Do While Not oRs.EOF
 
@@ -881,7 +881,7 @@ Erro_CarregaFatores:
         oSql = Nothing
 
         ' An empty result leaves before Clear, so the combo keeps whatever it held.
-        If oRs.EOF Then Exit Sub
+        If oRs.EOF Then GoTo EXIT_CarregaFatoresCombo
 
         pCombo.Clear()
 
