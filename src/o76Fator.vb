@@ -212,6 +212,7 @@ Public Class o76Fator
         End If
         '
 Cleanup:
+        If Not lrs Is Nothing Then lrs.Close()
         lrs = Nothing
         '
         Exit Function
@@ -357,6 +358,7 @@ TrataErro:
         End If
         '
 Cleanup:
+        If Not lRs Is Nothing Then lRs.Close()
         lRs = Nothing
         '
         Exit Function
@@ -424,6 +426,7 @@ TrataErro:
         mBuscaChave = True
         '
 Cleanup:
+        If Not rs Is Nothing Then rs.Close()
         rs = Nothing
         '
         Exit Function

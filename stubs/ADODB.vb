@@ -52,6 +52,11 @@ Namespace ADODB
         Public Sub MoveNext()
             mAtual += 1
         End Sub
+
+        ''' <summary>Lets go of the rows read.</summary>
+        Public Sub Close()
+            mLinhas.Clear()
+        End Sub
     End Class
 
     Public Class Field
