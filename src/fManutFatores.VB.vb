@@ -110,7 +110,7 @@ Partial Friend Class fManutFatores
                         .TotalSet = True
                         Call .MontaSet(crEnumFatorQualSet.cr1Fatores)
                         If .Retorno = 0 Then
-                            iRet = oErr.CR_ExibeErros(0, "O grupo " & SELECAO.CodGrupo & " possui fatores e não pode ser excluído.", 16, "Exclusão de Grupo", 0)
+                            iRet = oErr.CR_ExibeErros(0, "O grupo " & SELECAO.CodGrupo & " possui fatores e não pode ser excluído.", vbCritical, "Exclusão de Grupo", 0)
                             GoTo EXIT_Clicado
                         End If
                         .CodGrupoFator = SELECAO.CodGrupo
@@ -220,7 +220,7 @@ Partial Friend Class fManutFatores
                             .OrdemGrau = CShort(txOrdemGrau.Text)
                             Call .Exclui(crEnumFatorQualSet.cr2Graus)
                         ElseIf .CalcProximoGrau() > 1 Then
-                            iRet = oErr.CR_ExibeErros(0, "O fator " & SELECAO.CodFator & " possui graus e não pode ser excluído.", 16, "Exclusão de Fator", 0)
+                            iRet = oErr.CR_ExibeErros(0, "O fator " & SELECAO.CodFator & " possui graus e não pode ser excluído.", vbCritical, "Exclusão de Fator", 0)
                             GoTo EXIT_Clicado
                         Else
                             Call .Exclui(crEnumFatorQualSet.cr1Fatores)
@@ -240,7 +240,7 @@ EXIT_Clicado:
 
 Erro_Clicado:
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "Barra de Ferramentas", 0)
+                                vbCritical, "Barra de Ferramentas", 0)
         Resume EXIT_Clicado
     End Sub
     ''' <summary>
@@ -311,7 +311,7 @@ Erro_Clicado:
         If oSql.CR_Traduz(sSql, False) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
-            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: MontaSet", 0)
+            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Function
         End If
 
@@ -355,7 +355,7 @@ Erro_Clicado:
             If oSql.CR_Traduz(sSql, False) Then
                 Call oCn.Execute(oSql.CR_SQLGerado, , -1)
             Else
-                iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: MontaSet", 0)
+                iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
                 Exit Function
             End If
 
@@ -377,7 +377,7 @@ Erro_Clicado:
         If oSql.CR_Traduz(sSql, False) Then
             Call oCn.Execute(oSql.CR_SQLGerado, , -1)
         Else
-            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: fDuplicaGraus", 0)
+            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: fDuplicaGraus", 0)
             Exit Function
         End If
 
@@ -391,7 +391,7 @@ Erro_Clicado:
         If oSql.CR_Traduz(sSql, False) Then
             Call oCn.Execute(oSql.CR_SQLGerado, , -1)
         Else
-            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: fDuplicaGraus", 0)
+            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: fDuplicaGraus", 0)
             Exit Function
         End If
 
@@ -407,7 +407,7 @@ EXIT_fDuplicaGraus:
 ERR_fDuplicaGraus:
 
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "fDuplicaGraus", 0)
+                                vbCritical, "fDuplicaGraus", 0)
         Resume EXIT_fDuplicaGraus
         Resume
     End Function
@@ -438,7 +438,7 @@ ERR_fDuplicaGraus:
         If oSql.CR_Traduz(sSql, False) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
-            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: MontaSet", 0)
+            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Sub
         End If
 
@@ -475,7 +475,7 @@ EXIT_SetaSelecionado:
 ERR_SetaSelecionado:
 
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "SetaSelecionado", 0)
+                                vbCritical, "SetaSelecionado", 0)
         Resume EXIT_SetaSelecionado
         Resume
     End Sub
@@ -550,7 +550,7 @@ ERR_SetaSelecionado:
     Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
         On Error Resume Next
         If CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crTBBGravar) Then
-            If oErr.CR_ExibeErros(1, "", 36, "Confirmação", 1) = vbYes Then
+            If oErr.CR_ExibeErros(1, "", vbQuestion + vbYesNo, "Confirmação", 1) = vbYes Then
                 Cancel = True
                 CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBBGravar)
             End If
@@ -668,7 +668,7 @@ EXIT_sBuscaGrupo:
 ERR_sBuscaGrupo:
 
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "Busca Grupo Seleção", 0)
+                                vbCritical, "Busca Grupo Seleção", 0)
         Resume EXIT_sBuscaGrupo
     End Sub
     ''' <summary>
@@ -698,7 +698,7 @@ ERR_sBuscaGrupo:
         If oSql.CR_Traduz(sSql, False) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
-            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: MontaSet", 0)
+            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Function
         End If
 
@@ -829,7 +829,7 @@ EXIT_CarregaFatores:
 
 Erro_CarregaFatores:
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "Carga dos Fatores/Graus", 0)
+                                vbCritical, "Carga dos Fatores/Graus", 0)
         Resume EXIT_CarregaFatores
         Resume
     End Sub
@@ -874,7 +874,7 @@ Erro_CarregaFatores:
         If oSql.CR_Traduz(sSql, True) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
-            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, 16, "Método: MontaSet", 0)
+            iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Sub
         End If
 
@@ -908,7 +908,7 @@ EXIT_CarregaFatoresCombo:
 
 Erro_CarregaFatoresCombo:
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "Carga dos Fatores Combo", 0)
+                                vbCritical, "Carga dos Fatores Combo", 0)
         Resume EXIT_CarregaFatoresCombo
         Resume
     End Sub
@@ -976,7 +976,7 @@ EXIT_CarregaGrupos:
 
 Erro_CarregaGrupos:
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "Carga dos Grupos", 0)
+                                vbCritical, "Carga dos Grupos", 0)
         Resume EXIT_CarregaGrupos
     End Sub
     ''' <summary>
@@ -1134,7 +1134,7 @@ EXIT_NodeClick:
 
 Erro_NodeClick:
         iRet = oErr.CR_ExibeErros(Err.Number, Err.Description,
-                                16, "Seleção", 0)
+                                vbCritical, "Seleção", 0)
         Resume EXIT_NodeClick
     End Sub
     ''' <summary>

@@ -187,12 +187,12 @@ Public Class o76Fator
         SePermiteExcluir = False
         '
         If mCnx Is Nothing Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1002, "", 16, "Método: SePermiteExcluir", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1002, "", vbCritical, "Método: SePermiteExcluir", 1)
             Exit Function
         End If
 
         If mTipoBanco = -1 Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1020, "", 16, "Método: SePermiteExcluir", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1020, "", vbCritical, "Método: SePermiteExcluir", 1)
             Exit Function
         End If
         '
@@ -200,7 +200,7 @@ Public Class o76Fator
             If .CR_Traduz(pSql, False) Then
                 lrs = mCnx.Execute(.CR_SQLGerado, , 0)
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: SePermiteExcluir", 0)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: SePermiteExcluir", 0)
                 GoTo Cleanup
             End If
         End With
@@ -218,7 +218,7 @@ Cleanup:
         Exit Function
         '
 TrataErro:
-        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: SePermiteExcluir", 0)
+        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: SePermiteExcluir", 0)
         SePermiteExcluir = False
         Resume Cleanup
         '
@@ -251,13 +251,13 @@ TrataErro:
         mSQL = ""
 
         If mCnx Is Nothing Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1002, "", 16, "Método: MontaSet", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1002, "", vbCritical, "Método: MontaSet", 1)
             mRetorno = 2
             Exit Sub
         End If
 
         If mTipoBanco = -1 Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1020, "", 16, "Método: MontaSet", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1020, "", vbCritical, "Método: MontaSet", 1)
             mRetorno = 2
             Exit Sub
         End If
@@ -305,7 +305,7 @@ TrataErro:
             If .CR_Traduz(mSQL, False) Then
                 mDset = mCnx.Execute(.CR_SQLGerado, , 0)
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: MontaSet", 0)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
                 mRetorno = 2
                 Exit Sub
             End If
@@ -320,7 +320,7 @@ TrataErro:
         Exit Sub
         '
 TrataErro:
-        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MontaSet", 0)
+        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: MontaSet", 0)
         mRetorno = 2
         '
     End Sub
@@ -342,7 +342,7 @@ TrataErro:
             If .CR_Traduz(mSQL, False) Then
                 lRs = mCnx.Execute(.CR_SQLGerado, , 0)
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: CalcProximoGrau", 0)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: CalcProximoGrau", 0)
                 GoTo Cleanup
             End If
         End With
@@ -363,7 +363,7 @@ Cleanup:
         '
         Exit Function
 TrataErro:
-        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: CalcProximoGrau", 0)
+        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: CalcProximoGrau", 0)
         CalcProximoGrau = CShort(-1)
         '
         Resume Cleanup
@@ -383,12 +383,12 @@ TrataErro:
         BuscaChave = False
         '
         If mCnx Is Nothing Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1002, "", 16, "Método: BuscaChave", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1002, "", vbCritical, "Método: BuscaChave", 1)
             Exit Function
         End If
 
         If mTipoBanco = -1 Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1020, "", 16, "Método: BuscaChave", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1020, "", vbCritical, "Método: BuscaChave", 1)
             Exit Function
         End If
         '
@@ -410,7 +410,7 @@ TrataErro:
             If .CR_Traduz(SQL, False) Then
                 rs = mCnx.Execute(.CR_SQLGerado, , 0)
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: BuscaChave", 0)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: BuscaChave", 0)
                 GoTo Cleanup
             End If
         End With
@@ -432,7 +432,7 @@ Cleanup:
         Exit Function
         '
 TrataErro:
-        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: BuscaChave", 0)
+        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: BuscaChave", 0)
         mBuscaChave = False
         BuscaChave = False
         '
@@ -450,7 +450,7 @@ TrataErro:
         ' Apenas tenta gravar se localizou o objeto em tabela
         '
         If mBuscaChave = False Then
-            Call CRFatorMgrLib.oErr.CR_ExibeErros(1024, "", 16, "Método: Salva", 1)
+            Call CRFatorMgrLib.oErr.CR_ExibeErros(1024, "", vbCritical, "Método: Salva", 1)
             mRetorno = 2
             Exit Sub
         End If
@@ -460,13 +460,13 @@ TrataErro:
             If pModo = 1 Then
                 mGrava = 1
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(45, "", 16, "Método: Salva", 1)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(45, "", vbCritical, "Método: Salva", 1)
                 mRetorno = 2
                 Exit Sub
             End If
         Else
             If pModo = 1 Then
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(15, "", 16, "Método: Salva", 1)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(15, "", vbCritical, "Método: Salva", 1)
                 mRetorno = 2
                 Exit Sub
             Else
@@ -558,7 +558,7 @@ MontaSQL:
             If .CR_Traduz(SQL, False) Then
                 mCnx.Execute(.CR_SQLGerado, , -1)
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: Salva", 0)
                 mRetorno = 2
                 Exit Sub
             End If
@@ -571,7 +571,7 @@ ExitFunction:
         Exit Sub
         '
 TrataErro:
-        If CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Salva", 0) = 4 Then
+        If CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: Salva", 0) = vbRetry Then
             Resume MontaSQL
         End If
         '
@@ -644,7 +644,7 @@ TrataErro:
         If mSaida = 1 Then
             Resume Next
         End If
-        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: MoveDados", 0)
+        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: MoveDados", 0)
         mRetorno = 2
         Resume ExitSub
         '
@@ -675,7 +675,7 @@ TrataErro:
             If .CR_Traduz(SQL, False) Then
                 mCnx.Execute(.CR_SQLGerado, , -1)
             Else
-                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Exclui", 0)
+                Call CRFatorMgrLib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, vbCritical, "Método: Exclui", 0)
                 mRetorno = 2
                 Exit Sub
             End If
@@ -686,7 +686,7 @@ TrataErro:
         Exit Sub
         '
 TrataErro:
-        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Método: Exclui", 0)
+        Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: Exclui", 0)
         mRetorno = 2
         '
     End Sub

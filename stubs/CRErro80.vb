@@ -16,10 +16,10 @@ Namespace CRErro80
             {1020, "A classe do banco de dados não foi informada."},
             {1024, "O registro não foi buscado antes de ser salvo."}}
 
-        Public Function CR_ExibeErros(ByVal pCodigo As Integer, ByVal pTexto As String, ByVal pEstilo As Short, ByVal pTitulo As String, ByVal pFlag As Short) As Short
+        Public Function CR_ExibeErros(ByVal pCodigo As Integer, ByVal pTexto As String, ByVal pEstilo As MsgBoxStyle, ByVal pTitulo As String, ByVal pFlag As Short) As Short
             If pFlag = 1 Then pTexto = mTextos(pCodigo)
             If Responde IsNot Nothing Then Return Responde(pCodigo, pTexto)
-            Return MsgBox(If(pCodigo = 0, "", "[" & pCodigo & "] ") & pTexto, CType(pEstilo, MsgBoxStyle), pTitulo)
+            Return MsgBox(If(pCodigo = 0, "", "[" & pCodigo & "] ") & pTexto, pEstilo, pTitulo)
         End Function
     End Class
 
