@@ -295,7 +295,6 @@ Erro_Clicado:
         Dim sSql As String
         Dim oRs As ADODB.Recordset
         Dim oCn As ADODB.Connection
-        Dim oSql As CRSql80.CRSql
 
         sSql = "SELECT * "
 
@@ -307,15 +306,12 @@ Erro_Clicado:
         sSql = sSql & " WHERE CodFator = $[" & pFatorSel & "]"
         sSql = sSql & " ORDER BY OrdemGrau ASC "
 
-        oSql = CRFatorMgrLib.oSql
         If oSql.CR_Traduz(sSql, False) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Function
         End If
-
-        oSql = Nothing
 
         ' With no grades to copy the method leaves before the two Avaliador updates, so the flags
         ' stay as they were.
@@ -351,15 +347,12 @@ Erro_Clicado:
             sSql = sSql & "])"
 
 
-            oSql = CRFatorMgrLib.oSql
             If oSql.CR_Traduz(sSql, False) Then
                 Call oCn.Execute(oSql.CR_SQLGerado, , -1)
             Else
                 iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
                 Exit Function
             End If
-
-            oSql = Nothing
 
             oRs.MoveNext()
 
@@ -373,29 +366,23 @@ Erro_Clicado:
         sSql = "UPDATE CAD_FATOR SET AVALIADOR = %9"
         sSql = sSql & " WHERE CODFATOR = $[" & pFatorSel & "]"
 
-        oSql = CRFatorMgrLib.oSql
         If oSql.CR_Traduz(sSql, False) Then
             Call oCn.Execute(oSql.CR_SQLGerado, , -1)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: fDuplicaGraus", 0)
             Exit Function
         End If
-
-        oSql = Nothing
 
         sSql = "UPDATE CAD_FATOR SET AVALIADOR = %0"
         sSql = sSql & " WHERE CODFATOR <> $[" & pFatorSel & "]"
         sSql = sSql & " AND AVALIADOR = %9"
 
-        oSql = CRFatorMgrLib.oSql
         If oSql.CR_Traduz(sSql, False) Then
             Call oCn.Execute(oSql.CR_SQLGerado, , -1)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: fDuplicaGraus", 0)
             Exit Function
         End If
-
-        oSql = Nothing
 
 EXIT_fDuplicaGraus:
 
@@ -423,7 +410,6 @@ ERR_fDuplicaGraus:
         Dim sSql As String
         Dim oRs As ADODB.Recordset
         Dim oCn As ADODB.Connection
-        Dim oSql As CRSql80.CRSql
 
         sSql = "SELECT CodFator "
 
@@ -434,15 +420,12 @@ ERR_fDuplicaGraus:
         sSql = sSql & " FROM CAD_FATOR "
         sSql = sSql & " WHERE Avaliador = %9"
 
-        oSql = CRFatorMgrLib.oSql
         If oSql.CR_Traduz(sSql, False) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Sub
         End If
-
-        oSql = Nothing
 
         ' Only the first flagged factor returned is looked up.
         If Not oRs.EOF Then
@@ -685,7 +668,6 @@ ERR_sBuscaGrupo:
         Dim oRs As ADODB.Recordset
         Dim oCn As ADODB.Connection
         Dim sMaior As String
-        Dim oSql As CRSql80.CRSql
 
         sSql = "SELECT CodFator FROM CAD_FATOR"
 
@@ -694,15 +676,12 @@ ERR_sBuscaGrupo:
         bFaz = True
 
 
-        oSql = CRFatorMgrLib.oSql
         If oSql.CR_Traduz(sSql, False) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Function
         End If
-
-        oSql = Nothing
 
         CodFatorNumerico = 0
         Do While Not oRs.EOF
@@ -842,7 +821,6 @@ Erro_CarregaFatores:
         Dim sSql As String
         Dim oRs As ADODB.Recordset
         Dim oCn As ADODB.Connection
-        Dim oSql As CRSql80.CRSql
 
         sSql = "SELECT F.CodFator, DenominacaoFator "
 
@@ -870,15 +848,12 @@ Erro_CarregaFatores:
                 sSql = sSql & " ORDER BY F.CodFator DESC"
         End Select
 
-        oSql = CRFatorMgrLib.oSql
         If oSql.CR_Traduz(sSql, True) Then
             oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Sub
         End If
-
-        oSql = Nothing
 
         ' An empty result leaves before Clear, so the combo keeps whatever it held.
         If oRs.EOF Then GoTo EXIT_CarregaFatoresCombo
