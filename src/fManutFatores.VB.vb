@@ -294,20 +294,17 @@ Erro_Clicado:
         Dim iRet As Short
         Dim sSql As String
         Dim oRs As ADODB.Recordset
-        Dim oCn As ADODB.Connection
 
         sSql = "SELECT * "
 
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
-
-        oCn = goConexao
 
         sSql = sSql & " FROM CAD_FATOR_GRAU "
         sSql = sSql & " WHERE CodFator = $[" & pFatorSel & "]"
         sSql = sSql & " ORDER BY OrdemGrau ASC "
 
         If oSql.CR_Traduz(sSql, False) Then
-            oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
+            oRs = goConexao.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Function
@@ -348,7 +345,7 @@ Erro_Clicado:
 
 
             If oSql.CR_Traduz(sSql, False) Then
-                Call oCn.Execute(oSql.CR_SQLGerado, , -1)
+                Call goConexao.Execute(oSql.CR_SQLGerado, , -1)
             Else
                 iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
                 Exit Function
@@ -367,7 +364,7 @@ Erro_Clicado:
         sSql = sSql & " WHERE CODFATOR = $[" & pFatorSel & "]"
 
         If oSql.CR_Traduz(sSql, False) Then
-            Call oCn.Execute(oSql.CR_SQLGerado, , -1)
+            Call goConexao.Execute(oSql.CR_SQLGerado, , -1)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: fDuplicaGraus", 0)
             Exit Function
@@ -378,7 +375,7 @@ Erro_Clicado:
         sSql = sSql & " AND AVALIADOR = %9"
 
         If oSql.CR_Traduz(sSql, False) Then
-            Call oCn.Execute(oSql.CR_SQLGerado, , -1)
+            Call goConexao.Execute(oSql.CR_SQLGerado, , -1)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: fDuplicaGraus", 0)
             Exit Function
@@ -409,19 +406,16 @@ ERR_fDuplicaGraus:
         Dim iRet As Short
         Dim sSql As String
         Dim oRs As ADODB.Recordset
-        Dim oCn As ADODB.Connection
 
         sSql = "SELECT CodFator "
 
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 
-        oCn = goConexao
-
         sSql = sSql & " FROM CAD_FATOR "
         sSql = sSql & " WHERE Avaliador = %9"
 
         If oSql.CR_Traduz(sSql, False) Then
-            oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
+            oRs = goConexao.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Sub
@@ -666,18 +660,16 @@ ERR_sBuscaGrupo:
         Dim sSql As String
         Dim bFaz As Boolean
         Dim oRs As ADODB.Recordset
-        Dim oCn As ADODB.Connection
         Dim sMaior As String
 
         sSql = "SELECT CodFator FROM CAD_FATOR"
 
-        oCn = goConexao
         sMaior = "0"
         bFaz = True
 
 
         If oSql.CR_Traduz(sSql, False) Then
-            oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
+            oRs = goConexao.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Function
@@ -820,13 +812,10 @@ Erro_CarregaFatores:
         Dim iRet As Short
         Dim sSql As String
         Dim oRs As ADODB.Recordset
-        Dim oCn As ADODB.Connection
 
         sSql = "SELECT F.CodFator, DenominacaoFator "
 
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
-
-        oCn = goConexao
 
         sSql = sSql & " FROM CAD_FATOR F"
 
@@ -849,7 +838,7 @@ Erro_CarregaFatores:
         End Select
 
         If oSql.CR_Traduz(sSql, True) Then
-            oRs = oCn.Execute(oSql.CR_SQLGerado, , 0)
+            oRs = goConexao.Execute(oSql.CR_SQLGerado, , 0)
         Else
             iRet = oErr.CR_ExibeErros(1019, oSql.CR_MsgErro & vbCrLf & oSql.CR_SQLGerado, vbCritical, "Método: MontaSet", 0)
             Exit Sub
