@@ -364,7 +364,7 @@ Cleanup:
         Exit Function
 TrataErro:
         Call CRFatorMgrLib.oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Método: CalcProximoGrau", 0)
-        CalcProximoGrau = CShort(-1)
+        CalcProximoGrau = -1
         '
         Resume Cleanup
         '
