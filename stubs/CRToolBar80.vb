@@ -47,7 +47,7 @@ Namespace CRToolBar80
         End Sub
 
         Public Sub CR_SetBotao(ByVal pBotao As crEnumTBBotoes, ByVal pStatus As crEnumTBBotaoStatus)
-            Seta(pBotao - 1, CStr(CInt(pStatus))(0))
+            Seta(pBotao - 1, CStr(pStatus)(0))
         End Sub
 
         Private Sub Seta(ByVal pIndice As Integer, ByVal pEstado As Char)
