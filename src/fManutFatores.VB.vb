@@ -719,7 +719,7 @@ NaoFaz:
 
         Dim iRet As Short
         Dim sKeyFator As String
-        Dim cUm As VBLibrary.VB6Node
+        Dim oNode As VBLibrary.VB6Node
         Dim sDscGrauWk As String
 
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
@@ -733,9 +733,9 @@ NaoFaz:
             .Indentation = 1
             .Style = VBLibrary.MSComctlLib.TreeStyleConstants.tvwTreelinesPlusMinusPictureText
             .LabelEdit = VBLibrary.MSComctlLib.LabelEditConstants.tvwManual
-            cUm = .Nodes.Add(Nothing, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwNext, "Root", "Fatores e Graus do Grupo", 0, 0)
-            cUm.Image = 1
-            cUm.Expanded = True
+            oNode = .Nodes.Add(Nothing, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwNext, "Root", "Fatores e Graus do Grupo", 0, 0)
+            oNode.Image = 1
+            oNode.Expanded = True
         End With
 
 
@@ -753,11 +753,11 @@ NaoFaz:
 
                 If .CodFator <> sKeyFator Then
 
-                    cUm = TVFator.Nodes.Add("Root", VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "F" & .CodFator, .CodFator & "-" & .DenominacaoFator, 0, 0)
-                    cUm.Tag = .CodFator
-                    cUm.Image = 2
+                    oNode = TVFator.Nodes.Add("Root", VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "F" & .CodFator, .CodFator & "-" & .DenominacaoFator, 0, 0)
+                    oNode.Tag = .CodFator
+                    oNode.Image = 2
                     If .CodFator = SELECAO.CodFator Then
-                        cUm.Expanded = True
+                        oNode.Expanded = True
                     End If
                     sKeyFator = .CodFator
 
@@ -774,11 +774,11 @@ NaoFaz:
 
                     ' Grade keys join factor, order and identification: factor 12, order 3, id A
                     ' gives "G12O3IA". The "F"/"G" prefix is what TVFator_NodeClick tests.
-                    cUm = TVFator.Nodes.Add("F" & .CodFator, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "G" & .CodFator & "O" & CStr(.OrdemGrau) & "I" & .IdentificacaoGrau, CStr(.OrdemGrau) & "(" & .IdentificacaoGrau & ")-" & sDscGrauWk, 0, 0)
+                    oNode = TVFator.Nodes.Add("F" & .CodFator, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "G" & .CodFator & "O" & CStr(.OrdemGrau) & "I" & .IdentificacaoGrau, CStr(.OrdemGrau) & "(" & .IdentificacaoGrau & ")-" & sDscGrauWk, 0, 0)
                     ' Tags carry the factor code and grade order that TVFator_NodeClick copies
                     ' into SELECAO.CodFator and txOrdemGrau.
-                    cUm.Tag = .OrdemGrau
-                    cUm.Image = 2
+                    oNode.Tag = .OrdemGrau
+                    oNode.Image = 2
 
                 End If
 
