@@ -1,7 +1,7 @@
 Imports CRToolBar80.crEnumTBBotoes
 Imports Xunit
 
-''' <summary>The toolbar's jobs in the maintenance screen: groups, factors and grades.</summary>
+''' <summary>What the toolbar does in the maintenance screen: groups, factors and grades.</summary>
 Public Class BarraTeste
     Inherits BaseTela
 

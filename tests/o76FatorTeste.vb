@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>o76Fator as the program joins it: BDConexao, BDClasse and the CRFatorMgrLib objects.</summary>
+''' <summary>o76Fator set up as o76ManutFatores sets it up: BDConexao, BDClasse and the CRFatorMgrLib objects.</summary>
 Public Class o76FatorTeste
     Inherits BaseTeste
 
